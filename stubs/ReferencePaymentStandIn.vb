@@ -124,8 +124,8 @@ Module ReferencePaymentStandIn
                         Return If(member Is Nothing, "", member.Value)
                     End Function
         Dim refNum As String = field("refNum"), resNum As String = field("resNum")
-        Dim minAmount As Double = Double.Parse("0" & field("minAmount"), CultureInfo.InvariantCulture)
-        Dim maxAmount As Double = Double.Parse("0" & field("maxAmount"), CultureInfo.InvariantCulture)
+        Dim minAmount As Double = Double.Parse(field("minAmount"), CultureInfo.InvariantCulture)
+        Dim maxAmount As Double = Double.Parse(field("maxAmount"), CultureInfo.InvariantCulture)
         Dim kept As List(Of Payment) = payments.Where(Function(p) p.Merchant = merchant AndAlso
             (refNum = "" OrElse p.RefNum = refNum) AndAlso (resNum = "" OrElse p.ResNum = resNum) AndAlso
             (maxAmount <= 0 OrElse (p.Amount >= minAmount AndAlso p.Amount <= maxAmount))).ToList()
