@@ -15,6 +15,7 @@ Public Class ReferencePaymentTests
         Assert.Equal("3400", service.verifyTransaction4("verify-ref", "2001", "a", "b", "c", "d", "e", "f"))
         Assert.Equal("-14", service.verifyTransaction2("verify-ref", "2002", "a", "b"))
         Assert.Equal("-14", service.verifyTransaction4("other-ref", "2001", "a", "b", "c", "d", "e", "f"))
+        Assert.StartsWith("https://", New ReferencePayment().Url)
     End Sub
 
     <Fact>

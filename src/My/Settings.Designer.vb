@@ -46,7 +46,7 @@ Namespace My
         
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://acquirer.sb24.com:80/ref-payment/ws/ReferencePayment"),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://acquirer.sb24.com/ref-payment/ws/ReferencePayment"),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl)>  _
         Public ReadOnly Property renvolio_renvolio_ReferencePayment() As String
             Get
